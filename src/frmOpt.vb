@@ -36,7 +36,7 @@ Public Class frmOpt
 
     Function GetFileName(ByVal FullPath As String) As String
         Dim tmpString As String
-        tmpString = Mid(FullPath, InStrRev(FullPath, "\", , CompareMethod.Binary) + 1)
+        tmpString = Mid(FullPath, InStrRev(Replace(FullPath, "/", "\"), "\", , CompareMethod.Binary) + 1)
         Return tmpString
     End Function
 

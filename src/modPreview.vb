@@ -74,7 +74,8 @@ Module modPreview
         IO.File.WriteAllText(Application.StartupPath & "\Temp\unsis.bat", "@echo off" & vbNewLine & _
                                   "java -cp " & Chr(34) & "sis.jar" & Chr(34) & " sis.Main " & Chr(34) & Replace(SisName, "%", "%%") & Chr(34) & " " & Chr(34) & Chr(34) & vbNewLine & _
                                   "pause")
-        unsis.StartInfo.FileName = Application.StartupPath & "\Temp\unsis.bat"
+        unsis.StartInfo.FileName = "cmd"
+        unsis.StartInfo.Arguments = "/c unsis.bat"
         unsis.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         unsis.StartInfo.UseShellExecute = True
         unsis.StartInfo.WorkingDirectory = Application.StartupPath & "\Temp"
@@ -122,7 +123,8 @@ Module modPreview
         IO.File.WriteAllText(batt, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv /v " & Chr(34) & Replace(mbmName, "%", "%%") & Chr(34) & " > temp.log" & vbNewLine & "echo " & Chr(34) & "done" & Chr(34) & " > end.log")
 
         ' Ora Eseguiamo lo scan del contenuto MBM
-        scanmbm.StartInfo.FileName = Application.StartupPath & "\Temp\scan.bat"
+        scanmbm.StartInfo.FileName = "cmd"
+        scanmbm.StartInfo.Arguments = "/c scan.bat"
         scanmbm.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         scanmbm.StartInfo.UseShellExecute = True
         scanmbm.StartInfo.WorkingDirectory = Application.StartupPath & "\Temp"
@@ -163,7 +165,8 @@ Module modPreview
         IO.File.WriteAllText(batt2, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv " & Chr(34) & "extract.txt" & Chr(34) & vbNewLine & "echo " & Chr(34) & "Finito" & Chr(34) & " > " & Chr(34) & Application.StartupPath & "\Temp\fine.log" & Chr(34))
 
         frmMain.lblAction.Text = modLingua.estMBM
-        extractmbm.StartInfo.FileName = Application.StartupPath & "\Temp\extract.bat"
+        extractmbm.StartInfo.FileName = "cmd"
+        extractmbm.StartInfo.Arguments = "/c extract.bat"
         extractmbm.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         extractmbm.StartInfo.UseShellExecute = True
         extractmbm.StartInfo.WorkingDirectory = Application.StartupPath & "\Temp"
@@ -436,6 +439,7 @@ Module modPreview
     End Function
 
     Public Function dBMP(ByVal FileImage As String, ByVal picbox As PictureBox) As Boolean
+        FileImage = Replace(FileImage, "\", IO.Path.DirectorySeparatorChar)
 
         Dim pltp As Bitmap = Image.FromFile(FileImage), Picb As New PictureBox
         Picb.Image = Image.FromFile(FileImage)
@@ -503,7 +507,7 @@ Stronzo:
         Next
     End Sub
     Public Function GetFileName(ByVal FullPath As String) As String
-        GetFileName = Mid(FullPath, InStrRev(FullPath, "\") + 1)
+        GetFileName = Mid(FullPath, InStrRev(Replace(FullPath, "/", "\"), "\") + 1)
     End Function
 #End Region
 End Module
