@@ -5,10 +5,6 @@ Public Class AnteprimaTests
         Return New PictureBox With {.Image = bmp}
     End Function
 
-    Private Shared Function Pixel(ByVal pic As PictureBox, ByVal x As Integer, ByVal y As Integer) As Color
-        Return CType(pic.Image, Bitmap).GetPixel(x, y)
-    End Function
-
     <Fact>
     Public Sub Scontorna_LaMascheraMostraNascondeEFonde()
         Dim sprite = Immagine(3, 1, Color.Red)

@@ -11,6 +11,10 @@ Module TemaDiProva
     Public ReadOnly Sprite As Color = Color.FromArgb(255, 0, 0)
     Public ReadOnly Sprite2 As Color = Color.FromArgb(128, 0, 128)
 
+    Public Function Pixel(ByVal pic As PictureBox, ByVal x As Integer, ByVal y As Integer) As Color
+        Return CType(pic.Image, Bitmap).GetPixel(x, y)
+    End Function
+
     ' A mask is white in its left half and black in the right one.
     Private Function Bmp(ByVal larghezza As Integer, ByVal altezza As Integer, ByVal colore As Color, Optional ByVal maschera As Boolean = False) As Byte()
         Dim riga As Integer = ((larghezza * 24 + 31) \ 32) * 4

@@ -1,8 +1,4 @@
 Public Class TemaTests
-    Private Shared Function Pixel(ByVal pic As PictureBox, ByVal x As Integer, ByVal y As Integer) As Integer
-        Return CType(pic.Image, Bitmap).GetPixel(x, y).ToArgb()
-    End Function
-
     <Fact>
     Public Sub EstraiTema_SenzaPacchetto_NonFaNulla()
         Assert.False(EstraiTema(""))
@@ -23,24 +19,24 @@ Public Class TemaTests
         Dim frmMain = Theme_Viewer.My.MyProject.Forms.frmMain
         Dim picMenu = frmMain.picMenu, picSchermo = frmMain.picSchermo, picStar = frmMain.picStar
         Dim principale = If(ThemesE, picSchermo, picMenu)
-        Assert.Equal(StatoBase.ToArgb(), Pixel(picMenu, 120, 10))
-        Assert.Equal(CentroBase.ToArgb(), Pixel(picMenu, 120, 100))
-        Assert.Equal(StatoAltro.ToArgb(), Pixel(picSchermo, 120, 10))
-        Assert.Equal(CentroAltro.ToArgb(), Pixel(picSchermo, 120, 100))
-        Assert.Equal(Preferiti.ToArgb(), Pixel(picStar, 88, 94))
-        Assert.Equal(If(ThemesE, BarraBase, BarraAltro).ToArgb(), Pixel(picSchermo, 90, 195))
-        Assert.Equal(If(ThemesE, BarraAltro, BarraBase).ToArgb(), Pixel(picMenu, 90, 195))
-        Assert.Equal(BarraAltro.ToArgb(), Pixel(picStar, 90, 195))
+        Assert.Equal(StatoBase.ToArgb(), Pixel(picMenu, 120, 10).ToArgb())
+        Assert.Equal(CentroBase.ToArgb(), Pixel(picMenu, 120, 100).ToArgb())
+        Assert.Equal(StatoAltro.ToArgb(), Pixel(picSchermo, 120, 10).ToArgb())
+        Assert.Equal(CentroAltro.ToArgb(), Pixel(picSchermo, 120, 100).ToArgb())
+        Assert.Equal(Preferiti.ToArgb(), Pixel(picStar, 88, 94).ToArgb())
+        Assert.Equal(If(ThemesE, BarraBase, BarraAltro).ToArgb(), Pixel(picSchermo, 90, 195).ToArgb())
+        Assert.Equal(If(ThemesE, BarraAltro, BarraBase).ToArgb(), Pixel(picMenu, 90, 195).ToArgb())
+        Assert.Equal(BarraAltro.ToArgb(), Pixel(picStar, 90, 195).ToArgb())
 
-        Assert.Equal(If(ThemesE, StatoBase, Sprite).ToArgb(), Pixel(picMenu, 2, 10))
-        Assert.Equal(If(ThemesE, Sprite, StatoBase).ToArgb(), Pixel(picMenu, 9, 10))
-        Assert.Equal(Sprite.ToArgb(), Pixel(principale, If(ThemesE, 172, 166), 10))
-        Assert.Equal(Sprite2.ToArgb(), Pixel(principale, 30, 20))
+        Assert.Equal(If(ThemesE, StatoBase, Sprite).ToArgb(), Pixel(picMenu, 2, 10).ToArgb())
+        Assert.Equal(If(ThemesE, Sprite, StatoBase).ToArgb(), Pixel(picMenu, 9, 10).ToArgb())
+        Assert.Equal(Sprite.ToArgb(), Pixel(principale, If(ThemesE, 172, 166), 10).ToArgb())
+        Assert.Equal(Sprite2.ToArgb(), Pixel(principale, 30, 20).ToArgb())
 
-        Assert.Equal(Color.Black.ToArgb(), Pixel(picMenu, 3, 31))
-        Assert.Equal(Color.White.ToArgb(), Pixel(picSchermo, 3, 31))
-        Assert.Equal(If(ThemesE, Color.White, Color.Black).ToArgb(), Pixel(principale, 80, 35))
-        Assert.Equal(Color.Black.ToArgb(), Pixel(principale, 10, 197))
+        Assert.Equal(Color.Black.ToArgb(), Pixel(picMenu, 3, 31).ToArgb())
+        Assert.Equal(Color.White.ToArgb(), Pixel(picSchermo, 3, 31).ToArgb())
+        Assert.Equal(If(ThemesE, Color.White, Color.Black).ToArgb(), Pixel(principale, 80, 35).ToArgb())
+        Assert.Equal(Color.Black.ToArgb(), Pixel(principale, 10, 197).ToArgb())
 
         Assert.True(frmMain.SalvaAnteprimaToolStripMenuItem.Enabled)
         Assert.True(frmMain.SalvaBaseLogoToolStripMenuItem.Enabled)
