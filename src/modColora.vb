@@ -15,6 +15,7 @@ Module modColora
                 If ColoreP.A > 0 Then bmpOut.SetPixel(x, y, System.Drawing.Color.FromArgb(bmpOnRec.GetPixel(x, y).A, Colore.R, Colore.G, Colore.B))
             Next
         Next
+        bmpOnRec.Dispose()
         picTarget.Image = bmpOut
         Return True
     End Function

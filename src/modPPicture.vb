@@ -11,10 +11,10 @@ Module modPPicture
         Dim cColor As Color
 
         ': Crea un nuovo BitMap delle dimensioni della picture di base
-        BmpData = New Bitmap(picImageBase.Width, picImageBase.Height) 'Carico le informazioni del bitmap
         ' A base with no image gets a blank control-sized bitmap; otherwise its existing image is
         ' drawn on in place.
         If picImageBase.Image Is Nothing = True Then
+            BmpData = New Bitmap(picImageBase.Width, picImageBase.Height) 'Carico le informazioni del bitmap
             picImageBase.Image = BmpData
         End If
 
@@ -28,6 +28,7 @@ Module modPPicture
         Else
             myDraw.DrawImage(picImageSopra.Image, x, y, picImageSopra.Image.Width, picImageSopra.Image.Height)
         End If
+        myDraw.Dispose()
 
         Return True
     End Function

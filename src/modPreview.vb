@@ -7,7 +7,7 @@ Module modPreview
     Public baseBarra As Boolean
 #Region "Estrazione contenuto SIS"
     Public Function EstraiTema(ByVal SisName As String) As Boolean
-        On Error Resume Next
+        On Error GoTo Errore
         Dim unsis As New Process
         Dim scanmbm As New Process
         Dim extractmbm As New Process
@@ -34,6 +34,8 @@ Module modPreview
 
         frmMain.lista.Items.Clear()
         frmMain.lista2.Items.Clear()
+        frmMain.picSprites.Image?.Dispose()
+        frmMain.picMaskera.Image?.Dispose()
         frmMain.picSprites.Image = Nothing
         frmMain.picMaskera.Image = Nothing
         PicBox1.Image = Nothing
@@ -81,7 +83,7 @@ Module modPreview
         unsis.StartInfo.WorkingDirectory = Application.StartupPath & "\Temp"
         unsis.Start()
 
-        Do Until IO.Directory.Exists(Application.StartupPath & "\Temp\system") = True
+        Do Until IO.Directory.Exists(Application.StartupPath & "\Temp\system") = True Or unsis.HasExited
             Application.DoEvents()
         Loop
 
@@ -231,7 +233,7 @@ Module modPreview
             dBMP(Application.StartupPath & "\Temp\base\img" & P & ".bmp", frmMain.picMenu)
         Next P
 
-        For P = 5 To mbmQta
+        For P = 6 To mbmQta
             baseBarra = False
             dBMP(Application.StartupPath & "\Temp\altro\img" & P & ".bmp", frmMain.picSchermo)
         Next P
@@ -246,6 +248,8 @@ Module modPreview
             Scontorna(False, frmMain.picSprites, frmMain.picMaskera, frmMain.picSchermo, 0, 0)
         End If
 
+        frmMain.picSprites.Image.Dispose()
+        frmMain.picMaskera.Image.Dispose()
         frmMain.picSprites.Image = Image.FromFile(CType(frmMain.lista.Items(2), String))
         frmMain.picMaskera.Image = Image.FromFile(CType(frmMain.lista.Items(3), String))
         If ThemeEditor Then
@@ -286,6 +290,8 @@ Module modPreview
         End If
         tc = Nothing
 
+        frmMain.picSprites.Image.Dispose()
+        frmMain.picMaskera.Image.Dispose()
         frmMain.picSprites.Image = Nothing
         frmMain.picMaskera.Image = Nothing
 
@@ -297,6 +303,8 @@ Module modPreview
             Scontorna(False, frmMain.picSprites, frmMain.picMaskera, frmMain.picMenu, 12, 0)
         End If
 
+        frmMain.picSprites.Image.Dispose()
+        frmMain.picMaskera.Image.Dispose()
         frmMain.picSprites.Image = Image.FromFile(CType(frmMain.lista2.Items(2), String))
         frmMain.picMaskera.Image = Image.FromFile(CType(frmMain.lista2.Items(3), String))
         If ThemeEditor Then
@@ -305,6 +313,8 @@ Module modPreview
             Scontorna(False, frmMain.picSprites, frmMain.picMaskera, frmMain.picMenu, 12, 0)
         End If
 
+        frmMain.picSprites.Image.Dispose()
+        frmMain.picMaskera.Image.Dispose()
         frmMain.picSprites.Image = Image.FromFile(CType(frmMain.lista2.Items(4), String))
         frmMain.picMaskera.Image = Image.FromFile(CType(frmMain.lista2.Items(5), String))
         If ThemeEditor Then
@@ -423,6 +433,8 @@ Module modPreview
 
         frmMain.lista.Items.Clear()
         frmMain.lista2.Items.Clear()
+        frmMain.picSprites.Image.Dispose()
+        frmMain.picMaskera.Image.Dispose()
         frmMain.picSprites.Image = Nothing
         frmMain.picMaskera.Image = Nothing
         PicBox1.Image = Nothing
@@ -436,6 +448,14 @@ Module modPreview
         End If
 
         EstraiTema = True
+        Exit Function
+Errore:
+        frmMain.lblAction.Text = Err.Description
+        frmMain.lblAction.Visible = True
+        frmMain.picLoad.Visible = False
+        frmMain.FileToolStripMenuItem.Enabled = True
+        frmMain.OpzioniToolStripMenuItem.Enabled = True
+        frmMain.AiutoToolStripMenuItem.Enabled = True
     End Function
 
     Public Function dBMP(ByVal FileImage As String, ByVal picbox As PictureBox) As Boolean
@@ -477,6 +497,8 @@ Module modPreview
                 frmMain.lista2.Items.Add(FileImage)
             End If
         End If
+        pltp.Dispose()
+        Picb.Image.Dispose()
         Return True
     End Function
 

@@ -43,5 +43,8 @@ Module modBatteria
 
         picPuntoT.Image = BmpData
         PaintPicture(picDestinazione, picPuntoT, x, y)
+        picPuntoT.Dispose()
+        BmpData.Dispose()
+        Return True
     End Function
 End Module

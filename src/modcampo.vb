@@ -39,6 +39,8 @@ Module modCampo
 
         picPuntoT.Image = BmpData
         PaintPicture(picDestinazione, picPuntoT, x, y)
+        picPuntoT.Dispose()
+        BmpData.Dispose()
 
         Return True
     End Function

@@ -92,9 +92,9 @@ Module modLingua
 
         For Contatore = 1 To myLines.Length - 1 'Per tutti gli elementi della lista myLines
             ' "Lang=x.ini" yields "x.ini"; text after a second "=" is dropped, and a line with no
-            ' "=" throws on index 1.
+            ' "=" is skipped.
             MyTmpEl = Split(myLines(Contatore), "=") 'Divido la riga in chiave e valore
-            DestList.Items.Add(MyTmpEl(1)) 'Aggiungo nella lista DestList l'elemento
+            If UBound(MyTmpEl) > 0 Then DestList.Items.Add(MyTmpEl(1)) 'Aggiungo nella lista DestList l'elemento
         Next Contatore
         Return True
     End Function

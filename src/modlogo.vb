@@ -23,6 +23,7 @@ Module modLogo
                 bmpLogo.SetPixel(x - InizioX, y - InizioY, Colore)
             Next
         Next
+        bmpSorgente.Dispose()
         picTarget.Image = bmpLogo
         Return True
     End Function

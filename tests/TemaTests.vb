@@ -4,6 +4,19 @@ Public Class TemaTests
         Assert.False(EstraiTema(""))
     End Sub
 
+    ' An unpacker that fails ends the wait, and the failure gives back the menus without a preview to save.
+    <Fact>
+    Public Sub EstraiTema_PacchettoRotto_RiportaErrore()
+        Dim rotto As String = Path.Combine(Path.GetTempPath(), "Rotto.sis")
+        File.WriteAllText(rotto, "non è un pacchetto")
+
+        Assert.False(EstraiTema(rotto))
+
+        Dim frmMain = Theme_Viewer.My.MyProject.Forms.frmMain
+        Assert.True(frmMain.FileToolStripMenuItem.Enabled)
+        Assert.False(frmMain.SalvaAnteprimaToolStripMenuItem.Enabled)
+    End Sub
+
     ' Bitmaps 1-5 go to picMenu and the others to picSchermo; ThemesE.mbm themes read the signal
     ' and battery masks inverted and show picSchermo, other themes show picMenu.
     <Theory>
