@@ -21,6 +21,7 @@ Module modRilevaColore
                 Next
             Next
         Next
+        bmpSorgente.Dispose()
         If Somma >= 128 * Conta Then Return Color.Black
         Return Color.White
     End Function

@@ -22,8 +22,12 @@ Module modScontorna
                 bmpOut.SetPixel(i, j, Color.FromArgb(Opacita, ColoreP.R, ColoreP.G, ColoreP.B))
             Next
         Next
+        bmpSprite.Dispose()
+        bmpMaschera.Dispose()
         picScontornata.Image = bmpOut
         PaintPicture(picTarget, picScontornata, x, y)
+        picScontornata.Dispose()
+        bmpOut.Dispose()
         Return True
     End Function
 End Module
