@@ -18,11 +18,9 @@ Public Class frmOpt
         LeggiOpzioni()
     End Sub
     Private Sub ListFolder(ByVal root As String)
-        Dim myFolder As Object
         Dim MyFiles As Object
         Dim tmpEl As String
 
-        myFolder = System.IO.Directory.GetDirectories(root)
         MyFiles = System.IO.Directory.GetFiles(root)
 
         'Carico lo elenco dei file nel ComboBox 
@@ -35,9 +33,7 @@ Public Class frmOpt
     End Sub
 
     Function GetFileName(ByVal FullPath As String) As String
-        Dim tmpString As String
-        tmpString = Mid(FullPath, InStrRev(Replace(FullPath, "/", "\"), "\", , CompareMethod.Binary) + 1)
-        Return tmpString
+        Return Mid(FullPath, InStrRev(Replace(FullPath, "/", "\"), "\", , CompareMethod.Binary) + 1)
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

@@ -7,8 +7,6 @@ Module modPPicture
         On Error Resume Next
         Dim myDraw As Drawing.Graphics 'Graphic
         Dim BmpData As Drawing.Bitmap 'Bitmap
-        Dim iX, iY As Integer
-        Dim cColor As Color
 
         ': Crea un nuovo BitMap delle dimensioni della picture di base
         ' A base with no image gets a blank control-sized bitmap; otherwise its existing image is

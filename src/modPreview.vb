@@ -503,7 +503,7 @@ Errore:
     End Function
 
     Public Function EstraiNum(ByVal Stringa As String) As String
-        Dim b() As String, A As String = "", Temp As String, RITORNO As String
+        Dim b() As String, A As String = "", Temp As String
         b = Split(Stringa, " ")
         For Putz = 0 To 1000
             On Error GoTo Stronzo
@@ -511,8 +511,7 @@ Errore:
         Next Putz
 Stronzo:
         Temp = Trim(Replace(Stringa, A, ""))
-        RITORNO = Mid(Temp, InStrRev(Temp, " ") + 1)
-        Return RITORNO
+        Return Mid(Temp, InStrRev(Temp, " ") + 1)
     End Function
     Private Sub ListFolder(ByVal root As String)
         Dim folders As Object = IO.Directory.GetDirectories(root)

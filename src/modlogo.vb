@@ -1,7 +1,6 @@
 Module modLogo
     Public Function EstraiLogo(ByVal picSource As PictureBox, ByVal picTarget As PictureBox) As Boolean
         Dim Colore As Color
-        Dim PosX, PosY As Integer
         ' Columns 65–161 and rows 2–26 inclusive give 97×25, the size of bmpLogo; the source must
         ' be at least 162×27 or GetPixel throws.
         Dim InizioX As Integer = 65
@@ -13,8 +12,6 @@ Module modLogo
 
         bmpSorgente = New Bitmap(picSource.Image, picSource.Image.Width, picSource.Image.Height)
         bmpLogo = New Bitmap(97, 25)
-        PosX = 0
-        PosY = 0
 
         'Copio l'area del logo nel nuovo bitmap
         For x = InizioX To FineX
