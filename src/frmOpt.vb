@@ -18,7 +18,7 @@ Public Class frmOpt
         LeggiOpzioni()
     End Sub
     Private Sub ListFolder(ByVal root As String)
-        Dim MyFiles As Object
+        Dim MyFiles() As String
         Dim tmpEl As String
 
         MyFiles = System.IO.Directory.GetFiles(root)

@@ -514,8 +514,8 @@ Stronzo:
         Return Mid(Temp, InStrRev(Temp, " ") + 1)
     End Function
     Private Sub ListFolder(ByVal root As String)
-        Dim folders As Object = IO.Directory.GetDirectories(root)
-        Dim files As Object = System.IO.Directory.GetFiles(root)
+        Dim folders() As String = IO.Directory.GetDirectories(root)
+        Dim files() As String = System.IO.Directory.GetFiles(root)
         Dim directory As String
         For Each file As String In files
             If Right(file, 3) = "mbm" Then
