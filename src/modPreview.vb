@@ -121,8 +121,8 @@ Module modPreview
 
 
         ' Cacciamo il codice batch per lo scan
-        Dim batt = Application.StartupPath & "\Temp\scan.bat"
-        IO.File.WriteAllText(batt, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv /v " & Chr(34) & Replace(mbmName, "%", "%%") & Chr(34) & " > temp.log" & vbNewLine & "echo " & Chr(34) & "done" & Chr(34) & " > end.log")
+        Dim scanBat = Application.StartupPath & "\Temp\scan.bat"
+        IO.File.WriteAllText(scanBat, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv /v " & Chr(34) & Replace(mbmName, "%", "%%") & Chr(34) & " > temp.log" & vbNewLine & "echo " & Chr(34) & "done" & Chr(34) & " > end.log")
 
         ' Ora Eseguiamo lo scan del contenuto MBM
         scanmbm.StartInfo.FileName = "cmd"
@@ -137,13 +137,13 @@ Module modPreview
         Loop
 
         ' Passiamo ad analizzare l'output del tool
-        Dim ToolLog As String, ToolLog1() As String, mbmQta As Integer
+        Dim ToolLog As String, ToolLogLines() As String, mbmQta As Integer
 
         ToolLog = IO.File.ReadAllText(Application.StartupPath & "\Temp\temp.log")
 
-        ToolLog1 = Split(ToolLog, vbNewLine) ' Ora abbiamo la linea giusta
+        ToolLogLines = Split(ToolLog, vbNewLine) ' Ora abbiamo la linea giusta
 
-        mbmQta = CInt(EstraiNum(ToolLog1(3)))
+        mbmQta = CInt(EstraiNum(ToolLogLines(3)))
         ' In mbmQta è presente il numero di componenti presenti nel tema
 
         ' Facciamo le due cartelline
@@ -163,8 +163,8 @@ Module modPreview
         ' Creiamo il file di lavoro
         IO.File.WriteAllText(Application.StartupPath & "\Temp\extract.txt", estrazione)
 
-        Dim batt2 = Application.StartupPath & "\Temp\extract.bat"
-        IO.File.WriteAllText(batt2, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv " & Chr(34) & "extract.txt" & Chr(34) & vbNewLine & "echo " & Chr(34) & "Finito" & Chr(34) & " > " & Chr(34) & Application.StartupPath & "\Temp\fine.log" & Chr(34))
+        Dim extractBat = Application.StartupPath & "\Temp\extract.bat"
+        IO.File.WriteAllText(extractBat, "cd " & Chr(34) & Application.StartupPath & "\Temp" & Chr(34) & vbNewLine & "bmconv " & Chr(34) & "extract.txt" & Chr(34) & vbNewLine & "echo " & Chr(34) & "Finito" & Chr(34) & " > " & Chr(34) & Application.StartupPath & "\Temp\fine.log" & Chr(34))
 
         frmMain.lblAction.Text = modLingua.estMBM
         extractmbm.StartInfo.FileName = "cmd"
@@ -461,15 +461,15 @@ Errore:
     Public Function dBMP(ByVal FileImage As String, ByVal picbox As PictureBox) As Boolean
         FileImage = Replace(FileImage, "\", IO.Path.DirectorySeparatorChar)
 
-        Dim pltp As Bitmap = Image.FromFile(FileImage), Picb As New PictureBox
+        Dim bmpImmagine As Bitmap = Image.FromFile(FileImage), Picb As New PictureBox
         Picb.Image = Image.FromFile(FileImage)
 
-        If pltp.Width = 176 Then
-            If pltp.Height = 44 Then
+        If bmpImmagine.Width = 176 Then
+            If bmpImmagine.Height = 44 Then
                 PaintPicture(picbox, Picb, 0, 0, 0, 0)
-            ElseIf pltp.Height = 144 Then
+            ElseIf bmpImmagine.Height = 144 Then
                 PaintPicture(picbox, Picb, 0, 44, 0, 0)
-            ElseIf pltp.Height = 20 Then
+            ElseIf bmpImmagine.Height = 20 Then
                 If ThemeEditor Then
                     If baseBarra Then
                         PaintPicture(frmMain.picSchermo, Picb, 0, 188, 0, 0)
@@ -484,20 +484,20 @@ Errore:
                     PaintPicture(frmMain.picStar, Picb, 0, 188, 0, 0)
                 End If
             End If
-        ElseIf pltp.Width = 167 Then
-            If pltp.Height = 176 Then
+        ElseIf bmpImmagine.Width = 167 Then
+            If bmpImmagine.Height = 176 Then
                 PaintPicture(frmMain.picStar, Picb, 0, 0, 176, 188)
             End If
-        ElseIf pltp.Width = 12 Then
-            If pltp.Height = 29 Then
+        ElseIf bmpImmagine.Width = 12 Then
+            If bmpImmagine.Height = 29 Then
                 frmMain.lista.Items.Add(FileImage)
             End If
-        ElseIf pltp.Width = 51 Then
-            If pltp.Height = 56 Then
+        ElseIf bmpImmagine.Width = 51 Then
+            If bmpImmagine.Height = 56 Then
                 frmMain.lista2.Items.Add(FileImage)
             End If
         End If
-        pltp.Dispose()
+        bmpImmagine.Dispose()
         Picb.Image.Dispose()
         Return True
     End Function
@@ -505,11 +505,11 @@ Errore:
     Public Function EstraiNum(ByVal Stringa As String) As String
         Dim b() As String, A As String = "", Temp As String
         b = Split(Stringa, " ")
-        For Putz = 0 To 1000
-            On Error GoTo Stronzo
-            A = b(Putz)
-        Next Putz
-Stronzo:
+        For i = 0 To 1000
+            On Error GoTo UltimaParola
+            A = b(i)
+        Next i
+UltimaParola:
         Temp = Trim(Replace(Stringa, A, ""))
         Return Mid(Temp, InStrRev(Temp, " ") + 1)
     End Function
