@@ -1,5 +1,3 @@
-Imports System.Drawing.Drawing2D
-
 Module modPPicture
     Public Function PaintPicture(ByVal picImageBase As PictureBox, ByVal picImageSopra As PictureBox, ByVal x As Integer, ByVal y As Integer, Optional ByVal pWidth As Single = 0.0, Optional ByVal pHeight As Single = 0.0) As Boolean
         ' Errors are ignored and True is still returned, so a missing overlay image just draws

@@ -1,5 +1,3 @@
-Imports System.Drawing.Bitmap
-
 Module modPreview
     Public mbmPath As String 'Percorso generico verso la cartella del tema
     Public mbmName As String 'Nome generico del contenitore immagini del tema
