@@ -33,7 +33,7 @@ Public Class frmOpt
     End Sub
 
     Function GetFileName(ByVal FullPath As String) As String
-        Return Mid(FullPath, InStrRev(Replace(FullPath, "/", "\"), "\", , CompareMethod.Binary) + 1)
+        Return modPreview.GetFileName(FullPath)
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
